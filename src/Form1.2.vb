@@ -388,7 +388,7 @@ Partial Public Class Form1
 
         End If
     End Sub
-    Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' This stops Windows Forms from raising InvalidOperationException when a control is used
         ' from a thread other than the one that created it.
         Control.CheckForIllegalCrossThreadCalls = False

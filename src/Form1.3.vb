@@ -150,7 +150,7 @@ Partial Public Class Form1
     ''' Stops polling, waits for the disconnect to finish, closes the port and then saves every
     ''' setting.
     ''' </summary>
-    Private Sub Form1_Closing(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Form1_Closing(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Closing
         Timer1.Enabled = False
         disconnect = True
         Timer6.Interval = 200

@@ -91,4 +91,75 @@ Partial Public Class Form1
     Friend WithEvents Button4 As Button
     Friend WithEvents Panel1 As Panel
     Friend WithEvents Panel2 As Panel
+
+    Private COMSELE As String
+    Private RACE07DIR As String
+    Private GTR2DIR As String
+    Private RPMSAVE As String
+    Private SIMBOXON As String
+    Private returndata As String
+    Private DUMMY As String
+    Private msg As String
+    Private title As String
+    Private style As MsgBoxStyle
+    Private response As MsgBoxResult
+    Private comerror As Boolean
+    Private connect As Boolean
+    Private disconnect As Boolean
+    Private CONNECTED As Boolean
+    Private Time6 As Boolean
+    Private setonce As Boolean
+    Private led1on As Boolean
+    Private led2on As Boolean
+    Private led3on As Boolean
+    Private led4on As Boolean
+    Private Counton As Boolean
+    Private Count As Integer
+    Private count2 As Integer
+    Private TIMERCOUNT As Integer
+    Private Timecom As Integer
+    Private nextpos As Integer
+    Private endpos As Integer
+    Private Port As Integer
+    Private Quantitat As Integer
+    Private discontimer As Integer
+    Private Scaleadju As Integer
+    Private SpeScaleadju As Integer
+    Private Maxrpmset As Integer
+    Private LIGHTS As Integer
+    Private PIT As Integer
+    Private PITSLIM As Integer
+    Private ign As Integer
+    Private nyttvarav As Integer
+    Private nyttvaravold As Integer
+    Private lapcount As String
+    Private RPM As Single
+    Private MAXRPM As Single
+    Private SPEED As Single
+    Private SPEEDKmh As Single
+    Private WATEMP As Single
+    Private OLTEMP As Single
+    Private literleft As Single
+    Private literleftold As Single
+    Private literavg As Single
+    Private literavglap As Single
+    Private fact As Double
+    Private rpmGaugeCal As Double
+    Private SpeGaugeCal As Double
+    ' The frame parts are text: nisse pads them with "000" and joins them between "A" and "Q".
+    Private GEAR As String
+    Private GEARSET As String
+    Private LIGHTSSET As String
+    Private rpmGauge As String
+    Private SpeGauge As String
+    Private Dades() As String
+    ' Auto-reset, so each wait in ConnectOnline needs a new connect or a new read.
+    Private connectDone As New System.Threading.AutoResetEvent(False)
+    Private receiveDone As New System.Threading.AutoResetEvent(False)
+    Private Globaladress As Integer
+    Private inputmmf As IntPtr
+
+    Private Declare Function OpenFileMappingA Lib "kernel32" (ByVal dwDesiredAccess As Integer, ByVal bInheritHandle As Integer, ByVal lpName As String) As Integer
+    Private Declare Function MapViewOfFile Lib "kernel32" (ByVal hFileMappingObject As Integer, ByVal dwDesiredAccess As Integer, ByVal dwFileOffsetHigh As Integer, ByVal dwFileOffsetLow As Integer, ByVal dwNumberOfBytesToMap As Integer) As IntPtr
+    Private Declare Function UnmapViewOfFile Lib "kernel32" (ByVal lpBaseAddress As IntPtr) As Integer
 End Class
