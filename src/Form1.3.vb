@@ -129,7 +129,10 @@ Partial Public Class Form1
                     Timecom = Timecom + 1
                     countText = Timecom
                 Loop Until Timecom >= 542000
-                returndata = comport.ReadExisting()
+                ' Mono's ReadExisting waits out ReadTimeout and throws when nothing has arrived, so
+                ' an empty buffer is taken as an empty reply, as ReadExisting gives on Windows.
+                returndata = ""
+                If comport.BytesToRead > 0 Then returndata = comport.ReadExisting()
                 ' The box must echo the exact command. A partial, longer or empty reply sets
                 ' comerror and hands the search to Findcom.
                 If returndata = "A0100000000000Q" Then
@@ -295,7 +298,7 @@ Partial Public Class Form1
                     Timecom = 0
                     ' Draining the buffer before the write keeps stale bytes from a previous
                     ' device out of the compared reply.
-                    returndata = comport.ReadExisting()
+                    If comport.BytesToRead > 0 Then returndata = comport.ReadExisting()
 
                     comport.Write("A0100000000000Q")
 
@@ -303,7 +306,8 @@ Partial Public Class Form1
                         Timecom = Timecom + 1
                         DUMMY = Timecom
                     Loop Until Timecom >= 542000
-                    returndata = comport.ReadExisting()
+                    returndata = ""
+                    If comport.BytesToRead > 0 Then returndata = comport.ReadExisting()
                     If returndata = "A0100000000000Q" Then
                         Label17.Text = "SIMBOX Online"
                         SIMBOXON = "ON"
