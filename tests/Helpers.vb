@@ -18,11 +18,84 @@ Module Helpers
         Return f.Controls.Find(name, True)(0)
     End Function
 
+    ' A private field of Form1, or a WithEvents member (those are properties).
     Function Field(f As Form1, name As String) As Object
-        Return GetType(Form1).GetField(name, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f)
+        Dim fi = GetType(Form1).GetField(name, BindingFlags.NonPublic Or BindingFlags.Instance)
+        If fi IsNot Nothing Then Return fi.GetValue(f)
+        Return GetType(Form1).GetProperty(name, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f)
     End Function
 
     Sub SetField(f As Form1, name As String, value As Object)
         GetType(Form1).GetField(name, BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(f, value)
     End Sub
+
+    Function Menu(f As Form1, name As String) As ToolStripMenuItem
+        Return CType(Field(f, name), ToolStripMenuItem)
+    End Function
+
+    ' Runs the private nisse once, as the timers and the socket reader do.
+    Sub Nisse(f As Form1)
+        GetType(Form1).GetMethod("nisse", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f, Nothing)
+    End Sub
+
+    ' Lets the form's timers and events run for the given time.
+    Sub Pump(ms As Integer)
+        Dim until = Now.AddMilliseconds(ms)
+        Do While Now < until
+            Application.DoEvents()
+            Threading.Thread.Sleep(5)
+        Loop
+    End Sub
 End Module
+
+' Serial devices for the tests: a pseudo-terminal from socat on a /dev/ttyUSB link. The device
+' either echoes every byte (a Simbox) or stays silent; either way what it receives goes to Log.
+Class Device
+    Implements IDisposable
+    Public ReadOnly Link As String
+    Public ReadOnly Log As String = IO.Path.GetTempFileName()
+    Private ReadOnly proc As Process
+
+    Sub New(link As String, echoes As Boolean)
+        Me.Link = link
+        Dim cmd = If(echoes, "tee ", "cat > ") & Log
+        proc = Process.Start("socat", "PTY,link=" & link & ",raw,echo=0 SYSTEM:'" & cmd & "'")
+        Do Until IO.File.Exists(link)
+            Threading.Thread.Sleep(20)
+        Loop
+    End Sub
+
+    Function Received() As String
+        Threading.Thread.Sleep(200)
+        Return IO.File.ReadAllText(Log, Text.Encoding.GetEncoding(28591))
+    End Function
+
+    Sub Dispose() Implements IDisposable.Dispose
+        Try
+            proc.Kill()
+            proc.WaitForExit()
+        Catch ex As InvalidOperationException
+        End Try
+        IO.File.Delete(Link)
+    End Sub
+End Class
+
+' Closes every message box that opens while it lives and keeps the boxes' titles.
+Class BoxCloser
+    Implements IDisposable
+    Public ReadOnly Titles As New List(Of String)
+    Private WithEvents timer As New Timer With {.Interval = 50, .Enabled = True}
+
+    Private Sub Tick(sender As Object, e As EventArgs) Handles timer.Tick
+        For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+            If f.GetType().Name = "MessageBoxForm" Then
+                Titles.Add(f.Text)
+                f.Close()
+            End If
+        Next
+    End Sub
+
+    Sub Dispose() Implements IDisposable.Dispose
+        timer.Dispose()
+    End Sub
+End Class
