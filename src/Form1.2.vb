@@ -328,10 +328,11 @@ Partial Public Class Form1
             End If
         End If
 
-        ' Example with fact 1 and scale 100: RPM 6000 gives 60, padded to "060".
+        ' Example with fact 1 and scale 100: RPM 6000 gives 60, padded to "060". fact divides once,
+        ' so with "scale to max" MAXRPM reaches the gauge's top, TextBox4.
         rpmGaugeCal = RPM / 100
         rpmGaugeCal = rpmGaugeCal * Scaleadju / 100 / fact
-        rpmGaugeCal = CInt(rpmGaugeCal / fact)
+        rpmGaugeCal = CInt(rpmGaugeCal)
         rpmGauge = Val(rpmGaugeCal)
         ' The value is padded and cut to three characters. A value of 1000 or more keeps only its
         ' last three digits.

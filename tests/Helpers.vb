@@ -99,3 +99,83 @@ Class BoxCloser
         timer.Dispose()
     End Sub
 End Class
+
+' The game's Pd program as the tests serve it: on a free loopback port, to one client, a packet
+' about every 100 ms made from Line (field=value pairs, the other fields 0), or Raw as it is.
+Class PdServer
+    Implements IDisposable
+    Public Line As String = "6=650 7=800 14=3"
+    Public Raw As String
+    Public Paused As Boolean
+    Public Dropped As Boolean
+    Public ReadOnly Port As Integer
+    Private ReadOnly listener As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
+
+    Sub New()
+        listener.Start()
+        Port = CType(listener.LocalEndpoint, Net.IPEndPoint).Port
+        Dim worker As New Threading.Thread(AddressOf Serve) With {.IsBackground = True}
+        worker.Start()
+    End Sub
+
+    Private Sub Serve()
+        Try
+            Using client = listener.AcceptTcpClient(), stream = client.GetStream()
+                Do
+                    If Not Paused Then
+                        Dim data = Text.Encoding.ASCII.GetBytes(If(Raw, Packet(Line)))
+                        stream.Write(data, 0, data.Length)
+                    End If
+                    Threading.Thread.Sleep(100)
+                Loop
+            End Using
+        Catch ex As Exception
+            Dropped = True
+        End Try
+    End Sub
+
+    ' The fields of line joined by NULs, fieldCount of them, the last padded with zeros to length.
+    Shared Function Packet(line As String, Optional length As Integer = 381, Optional fieldCount As Integer = 56) As String
+        Dim fields = Enumerable.Repeat("0", fieldCount).ToArray()
+        For Each pair In line.Split({" "c}, StringSplitOptions.RemoveEmptyEntries)
+            fields(CInt(pair.Split("="c)(0))) = pair.Split("="c)(1)
+        Next
+        Dim joined = String.Join(vbNullChar, fields)
+        Return joined.Substring(0, joined.Length - 1) & New String("0"c, Math.Max(1, length - joined.Length + 1))
+    End Function
+
+    Sub Dispose() Implements IDisposable.Dispose
+        listener.Stop()
+    End Sub
+End Class
+
+' Answers each file dialog that opens while it lives: types Path and presses Open, or cancels
+' when Path is Nothing.
+Class DialogAnswer
+    Implements IDisposable
+    Public Path As String
+    Private WithEvents timer As New Timer With {.Interval = 100, .Enabled = True}
+
+    Private Sub Tick(sender As Object, e As EventArgs) Handles timer.Tick
+        For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+            If f.GetType().Name = "DialogForm" Then
+                Dim buttons = All(f).OfType(Of Button)()
+                If Path Is Nothing Then
+                    buttons.First(Function(b) b.Text = "Cancel").PerformClick()
+                Else
+                    ' The file name box, not the one that lists the filters.
+                    All(f).OfType(Of ComboBox)().First(Function(c) Not c.Text.Contains("*")).Text = Path
+                    buttons.First(Function(b) b.Text = "Open").PerformClick()
+                End If
+            End If
+        Next
+    End Sub
+
+    Private Shared Function All(c As Control) As IEnumerable(Of Control)
+        Return c.Controls.Cast(Of Control).SelectMany(Function(x) {x}.Concat(All(x)))
+    End Function
+
+    Sub Dispose() Implements IDisposable.Dispose
+        timer.Dispose()
+    End Sub
+End Class
