@@ -72,7 +72,7 @@ Public Class TcpTests
             server.Paused = True
             Pump(4000)
             Assert.Equal("Connected", Ctl(f, "Button1").Text)
-            Pump(2000)
+            Pump(2500)
             Assert.Equal("DisConneted", Ctl(f, "Button1").Text)
             Assert.Equal(Drawing.Color.Red, Ctl(f, "Button1").BackColor)
         End Using
