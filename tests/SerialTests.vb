@@ -10,6 +10,17 @@ Public Class SerialTests
         Return CType(Field(f, "comport"), SerialPort)
     End Function
 
+    ' A started form with Simlight stored as chosen on the device's port, and shift stage 1 at
+    ' 8000 so that no shift light is lit before data arrives.
+    Private Shared Function SimlightOn(light As Device) As Form1
+        SaveSetting("Simbox", "Myini", "COMPORT", light.Link)
+        SaveSetting("Simbox", "Myini", "SIMLIGHT", "True")
+        SaveSetting("Simbox", "Myini", "MAXRPM", "8000")
+        Dim f As New Form1
+        f.Show()
+        Return f
+    End Function
+
     <Fact>
     Public Sub SimboxOnTheStoredPortAnswersTheProbe()
         FreshSettings()
@@ -72,11 +83,7 @@ Public Class SerialTests
     Public Sub SimlightStartsWithTimer1SendingLightsThenZero()
         FreshSettings()
         Using light As New Device("/dev/ttyUSB7", False)
-            SaveSetting("Simbox", "Myini", "COMPORT", light.Link)
-            SaveSetting("Simbox", "Myini", "SIMLIGHT", "True")
-            SaveSetting("Simbox", "Myini", "MAXRPM", "8000")
-            Using f As New Form1
-                f.Show()
+            Using f = SimlightOn(light)
                 Assert.Equal(9600, Port(f).BaudRate)
                 Pump(1500)
                 ' Load's nisse sends the worm bit (64) as one character, Timer1 the same as text,
@@ -92,11 +99,7 @@ Public Class SerialTests
     Public Sub LedButtonsLightTheirBitsUntilClickedAgain()
         FreshSettings()
         Using light As New Device("/dev/ttyUSB7", False)
-            SaveSetting("Simbox", "Myini", "COMPORT", light.Link)
-            SaveSetting("Simbox", "Myini", "SIMLIGHT", "True")
-            SaveSetting("Simbox", "Myini", "MAXRPM", "8000")
-            Using f As New Form1
-                f.Show()
+            Using f = SimlightOn(light)
                 Dim led1 = CType(Ctl(f, "Button2"), Button), led2 = CType(Ctl(f, "Button3"), Button)
                 Pump(1200)
                 led1.PerformClick()
