@@ -23,6 +23,11 @@ Public Class RulesTests
         Return CInt(Field(f, "LIGHTS")) And 15
     End Function
 
+    ' Six passes: the lights of each, with the blink phase (Counton) it ran in.
+    Private Shared Function SixPasses(f As Form1) As List(Of (Integer, Boolean))
+        Return Enumerable.Range(0, 6).Select(Function(i) (Lights(f), CBool(Field(f, "Counton")))).ToList()
+    End Function
+
     <Fact>
     Public Sub FuelUsePerLapAverageAndLapsLeft()
         Using f = Started()
@@ -95,14 +100,14 @@ Public Class RulesTests
             CType(Ctl(f, "CheckBox1"), CheckBox).Checked = True
             CType(Ctl(f, "CheckBox27"), CheckBox).Checked = True
             SetField(f, "PITSLIM", 1)
-            Dim blinks = Enumerable.Range(0, 6).Select(Function(i) (Lights(f), CBool(Field(f, "Counton")))).ToList()
+            Dim blinks = SixPasses(f)
             ' Red (ticked here) and yellow (ticked by default).
             Assert.All(blinks, Sub(b) Assert.Equal(If(b.Item2, 5, 0), b.Item1))
             Assert.Equal(3, blinks.Where(Function(b) b.Item2).Count())
             Assert.Equal(" ON", Ctl(f, "Label11").Text)
             SetField(f, "PITSLIM", 0)
             SetField(f, "OLTEMP", 102)
-            blinks = Enumerable.Range(0, 6).Select(Function(i) (Lights(f), CBool(Field(f, "Counton")))).ToList()
+            blinks = SixPasses(f)
             Assert.All(blinks, Sub(b) Assert.Equal(If(b.Item2, 2, 0), b.Item1))
             SetField(f, "OLTEMP", 0)
             SetField(f, "WATEMP", 102)
@@ -118,7 +123,7 @@ Public Class RulesTests
             CType(Ctl(f, "CheckBox22"), CheckBox).Checked = True
             CType(Ctl(f, "CheckBox15"), CheckBox).Checked = True
             SetField(f, "literleft", 9)
-            Dim blinks = Enumerable.Range(0, 6).Select(Function(i) (Lights(f), CBool(Field(f, "Counton")))).ToList()
+            Dim blinks = SixPasses(f)
             Assert.All(blinks, Sub(b) Assert.Equal(If(b.Item2, 4, 0), b.Item1))
             SetField(f, "literleft", 50)
             SetField(f, "PIT", 1)
