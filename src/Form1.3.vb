@@ -121,14 +121,14 @@ Partial Public Class Form1
             If comerror = False Then
                 comport.Write("A0100000000000Q")
                 Timecom = 0
-                ' The reply wait is a counted busy loop, not a timer, so its length depends on how
-                ' fast this machine runs it, and the UI does not repaint meanwhile. ReadExisting
-                ' returns only bytes already received, so the whole echo must arrive before the
-                ' count reaches 542000.
+                Dim sent As Date = Now
+                ' The reply wait is a counted busy loop, and the UI does not repaint meanwhile.
+                ' ReadExisting returns only bytes already received, so after the count the loop
+                ' goes on until the 15 bytes of the echo are in or ReadTimeout has passed.
                 Do
                     Timecom = Timecom + 1
                     countText = Timecom
-                Loop Until Timecom >= 542000
+                Loop Until Timecom >= 542000 AndAlso (comport.BytesToRead >= 15 OrElse Now >= sent.AddMilliseconds(comport.ReadTimeout))
                 ' Mono's ReadExisting waits out ReadTimeout and throws when nothing has arrived, so
                 ' an empty buffer is taken as an empty reply, as ReadExisting gives on Windows.
                 returndata = ""
@@ -251,6 +251,7 @@ Partial Public Class Form1
     ''' </summary>
     Private Sub Findcom()
 
+        ListBox1.Items.Clear()
         For Each sp As String In My.Computer.Ports.SerialPortNames
             ListBox1.Items.Add(sp)
         Next
@@ -301,11 +302,12 @@ Partial Public Class Form1
                     If comport.BytesToRead > 0 Then returndata = comport.ReadExisting()
 
                     comport.Write("A0100000000000Q")
+                    Dim sent As Date = Now
 
                     Do
                         Timecom = Timecom + 1
                         DUMMY = Timecom
-                    Loop Until Timecom >= 542000
+                    Loop Until Timecom >= 542000 AndAlso (comport.BytesToRead >= 15 OrElse Now >= sent.AddMilliseconds(comport.ReadTimeout))
                     returndata = ""
                     If comport.BytesToRead > 0 Then returndata = comport.ReadExisting()
                     If returndata = "A0100000000000Q" Then

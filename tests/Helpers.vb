@@ -49,7 +49,8 @@ Module Helpers
 End Module
 
 ' Serial devices for the tests: a pseudo-terminal from socat on a /dev/ttyUSB link. The device
-' either echoes every byte (a Simbox) or stays silent; either way what it receives goes to Log.
+' either echoes what it receives 200 ms later (a Simbox, as late as one behind a slow adapter may
+' answer) or stays silent; either way what it receives goes to Log at once.
 Class Device
     Implements IDisposable
     Public ReadOnly Link As String
@@ -58,7 +59,9 @@ Class Device
 
     Sub New(link As String, echoes As Boolean)
         Me.Link = link
-        Dim cmd = If(echoes, "tee ", "cat > ") & Log
+        Dim chunk = Log & ".echo"
+        Dim cmd = If(echoes, "tee " & Log & " | while dd bs=64 count=1 of=" & chunk & " 2>/dev/null && [ -s " & chunk &
+                      " ]; do sleep 0.2; cat " & chunk & "; done", "cat > " & Log)
         proc = Process.Start("socat", "PTY,link=" & link & ",raw,echo=0 SYSTEM:'" & cmd & "'")
         Do Until IO.File.Exists(link)
             Threading.Thread.Sleep(20)

@@ -24,7 +24,7 @@ Public Class SerialTests
     <Fact>
     Public Sub SimboxOnTheStoredPortAnswersTheProbe()
         FreshSettings()
-        Using box As New Device("/dev/ttyUSB7", True), f As New Form1
+        Using box As New Device("/dev/ttyUSB7", True), boxes As New BoxCloser, f As New Form1
             SaveSetting("Simbox", "Myini", "COMPORT", box.Link)
             f.Show()
             Menu(f, "SimboxInterfaceToolStripMenuItem").PerformClick()
@@ -38,7 +38,7 @@ Public Class SerialTests
     Public Sub SearchKeepsTheEchoingPortAndSavesIt()
         FreshSettings()
         SaveSetting("Simbox", "Myini", "COMPORT", "/dev/ttyUSB9")
-        Using silent As New Device("/dev/ttyUSB6", False), box As New Device("/dev/ttyUSB7", True)
+        Using silent As New Device("/dev/ttyUSB6", False), box As New Device("/dev/ttyUSB7", True), boxes As New BoxCloser
             Dim f As New Form1
             f.Show()
             Menu(f, "SimboxInterfaceToolStripMenuItem").PerformClick()
@@ -61,6 +61,12 @@ Public Class SerialTests
             Assert.Equal("NO SIMBOX FOUND !", Field(f, "msg"))
             Assert.Equal(Probe, silent.Received())
             Assert.False(Port(f).IsOpen)
+            ' A second search tries the ports there are now: the added one, not the one gone.
+            silent.Dispose()
+            Using box As New Device("/dev/ttyUSB7", True)
+                Menu(f, "SimboxInterfaceToolStripMenuItem").PerformClick()
+                Assert.Equal(box.Link, Port(f).PortName)
+            End Using
         End Using
     End Sub
 
@@ -130,7 +136,7 @@ Public Class SerialTests
     <Fact>
     Public Sub SimboxFrameCarriesLightsGearAndGauges()
         FreshSettings()
-        Using box As New Device("/dev/ttyUSB7", True)
+        Using box As New Device("/dev/ttyUSB7", True), boxes As New BoxCloser
             SaveSetting("Simbox", "Myini", "COMPORT", box.Link)
             SaveSetting("Simbox", "Myini", "SIMBOX", "True")
             Using f As New Form1
@@ -160,7 +166,7 @@ Public Class SerialTests
     <Fact>
     Public Sub LcdInterfaceTogglesTheTallForm()
         FreshSettings()
-        Using box As New Device("/dev/ttyUSB7", True), f As New Form1
+        Using box As New Device("/dev/ttyUSB7", True), boxes As New BoxCloser, f As New Form1
             SaveSetting("Simbox", "Myini", "COMPORT", box.Link)
             SaveSetting("Simbox", "Myini", "SIMBOX", "True")
             f.Show()
