@@ -125,6 +125,7 @@ Partial Public Class Form1
             ' afterwards.
             xsimslot = Marshal.PtrToStructure(inputmmf, GetType(SLOTSTRUCT))
             UnmapViewOfFile(inputmmf)
+            CloseHandle(Me.Globaladress)
             RPM = xsimslot.slotdata30
             GEAR = xsimslot.slotdata31
             SPEED = xsimslot.slotdata32

@@ -1,10 +1,9 @@
-/* Stand-in for the three calls of Windows' kernel32 that the program makes to read X-Sim's shared
+/* Stand-in for the four calls of Windows' kernel32 that the program makes to read X-Sim's shared
  * slot, over POSIX shared memory: the mapping "Global\xsimgaugeslot" is the object
  * shm_open("/Global\xsimgaugeslot"), the file /dev/shm/Global\xsimgaugeslot. Mono finds it as
  * libkernel32.so through LD_LIBRARY_PATH, which stubs/run sets.
- * A handle is its file descriptor + 1, so 0 stays "no such mapping". The program never closes a
- * handle (CloseHandle is not among its calls), so the descriptor is closed once its view is
- * mapped: a handle serves one view. */
+ * A handle is its file descriptor + 1, so 0 stays "no such mapping". As on Windows, a handle stays
+ * open until CloseHandle, and a view stays mapped until UnmapViewOfFile. */
 #include <fcntl.h>
 #include <stdio.h>
 #include <sys/mman.h>
@@ -31,7 +30,6 @@ void *MapViewOfFile(int handle, int access, int offsetHigh, int offsetLow, int b
         return NULL;
     size_t length = bytes ? (size_t)bytes : (size_t)(st.st_size - offset);
     void *base = mmap(NULL, length, PROT_READ | PROT_WRITE, MAP_SHARED, fd, offset);
-    close(fd);
     if (base == MAP_FAILED)
         return NULL;
     for (int i = 0; i < MAXVIEWS; i++)
@@ -51,4 +49,9 @@ int UnmapViewOfFile(void *base)
             return munmap(base, views[i].length) == 0;
         }
     return 0;
+}
+
+int CloseHandle(int handle)
+{
+    return close(handle - 1) == 0;
 }

@@ -41,6 +41,10 @@ Public Class XSimTests
             Assert.Equal("44.00", Ctl(f, "Label19").Text)
             Assert.Equal("Pits", Ctl(f, "Label5").Text)
             Assert.Equal(" ON", Ctl(f, "Label37").Text)
+            ' Each tick closes the mapping handle that it opened.
+            Dim descriptors = Directory.GetFiles("/proc/self/fd").Length
+            Pump(1200)
+            Assert.InRange(Directory.GetFiles("/proc/self/fd").Length, 0, descriptors + 2)
             File.Delete(Slot)
             Pump(300)
             Assert.Equal(1000, Timer3(f).Interval)
