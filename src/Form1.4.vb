@@ -154,6 +154,7 @@ Partial Public Class Form1
     Private Sub Button7_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button7.Click
         If connect = True Then
             connect = False
+            disconnect = True
             Button1.BackColor = SystemColors.Control
 
         End If
@@ -218,7 +219,7 @@ Partial Public Class Form1
         Dim state As StateObject = CType(ar.AsyncState, StateObject)
         Dim client As Socket = state.workSocket
         ' A disconnect request is carried out only here, when the next read completes.
-        ' Disconnectsub, CONNECTSIM, XSim and Timer5 just set the flag, and the EndReceive below
+        ' Disconnectsub, CONNECTSIM, XSim, Button7 and Timer5 just set the flag, and the EndReceive below
         ' then meets the closed socket and exits.
         If disconnect = True Then
             client.Shutdown(SocketShutdown.Both)

@@ -54,7 +54,7 @@ Public Class XSimTests
     <Fact>
     Public Sub Button7TogglesThePolling()
         FreshSettings()
-        Using f As New Form1
+        Using server As New PdServer, f As New Form1
             f.Show()
             Dim button7 = CType(Ctl(f, "Button7"), Button)
             button7.PerformClick()
@@ -63,6 +63,12 @@ Public Class XSimTests
             button7.PerformClick()
             Assert.False(Timer3(f).Enabled)
             Assert.Equal(Drawing.SystemColors.Control, button7.BackColor)
+            ' Pressed while the socket link is connected, it ends that link.
+            Ctl(f, "TextBox6").Text = server.Port.ToString()
+            CType(Ctl(f, "Button1"), Button).PerformClick()
+            button7.PerformClick()
+            Pump(500)
+            Assert.True(server.Dropped)
         End Using
     End Sub
 
