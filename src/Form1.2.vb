@@ -254,9 +254,8 @@ Partial Public Class Form1
         Else
             Label37.Text = "OFF"
         End If
-        ' And binds tighter than Or, so water temperature over the limit lights steadily while oil
-        ' temperature over the limit lights only during the Counton blink phase.
-        If WATEMP > Val(TextBox17.Text) Or OLTEMP > Val(TextBox17.Text) And Counton = True Then
+        ' Water or oil temperature over the limit lights during the Counton blink phase.
+        If (WATEMP > Val(TextBox17.Text) Or OLTEMP > Val(TextBox17.Text)) And Counton = True Then
             If CheckBox28.CheckState = CheckState.Checked Then
                 TMPSHIFTLITE1 = True
             End If

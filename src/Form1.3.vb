@@ -446,14 +446,13 @@ Partial Public Class Form1
 
         If led1on = False Then
             led1on = True
-            ' Timer4 is shared by the three LED buttons, so turning any one of them off stops it
-            ' for all.
+            ' Timer4 is shared by the three LED buttons, so it stops only when none of them is on.
             Timer4.Enabled = True
             Button2.BackColor = Color.Green
             ' Manual LED control and the worm pattern are exclusive.
             WormOnToolStripMenuItem.Checked = False
         Else
-            Timer4.Enabled = False
+            Timer4.Enabled = led2on Or led3on
             led1on = False
             Button2.BackColor = System.Drawing.SystemColors.Control
             nisse()
@@ -468,7 +467,7 @@ Partial Public Class Form1
             Button3.BackColor = Color.Green
             WormOnToolStripMenuItem.Checked = False
         Else
-            Timer4.Enabled = False
+            Timer4.Enabled = led1on Or led3on
             led2on = False
             Button3.BackColor = System.Drawing.SystemColors.Control
             nisse()
@@ -483,7 +482,7 @@ Partial Public Class Form1
             Button4.BackColor = Color.Green
             WormOnToolStripMenuItem.Checked = False
         Else
-            Timer4.Enabled = False
+            Timer4.Enabled = led1on Or led2on
             led3on = False
             Button4.BackColor = System.Drawing.SystemColors.Control
             nisse()

@@ -247,9 +247,6 @@ Partial Public Class Form1
         If bytesRead > 0 Then
             ' There might be more data, so store the data received so far.
             state.sb.Append(Encoding.ASCII.GetString(state.buffer, 0, bytesRead))
-            ' Get the rest of the data.
-            client.BeginReceive(state.buffer, 0, StateObject.BufferSize, 0, _
-            New AsyncCallback(AddressOf ReceiveCallback), state)
             ' All the data has arrived; put it in response.
             If state.sb.Length > 0 Then
                 ' Fields are NUL-separated, so Quantitat is the field count minus one; "a", "b"
@@ -285,6 +282,10 @@ Partial Public Class Form1
                 End If
 
             End If
+            ' Get the rest of the data, once this read is parsed, so that two reads never share
+            ' the buffer and the string builder.
+            client.BeginReceive(state.buffer, 0, StateObject.BufferSize, 0, _
+            New AsyncCallback(AddressOf ReceiveCallback), state)
             ' Set on every nonempty read; ConnectOnline takes the first one within 500 ms as proof
             ' that data is arriving.
             receiveDone.Set()
@@ -335,6 +336,11 @@ Partial Public Class Form1
             CONNECTED = True
             Button1.BackColor = Color.Green
             Button1.Text = "Connected"
+        Else
+            ' A failed attempt leaves the button ready to connect again.
+            connect = False
+            Button1.Text = "Connect"
+            Button1.BackColor = SystemColors.Control
         End If
 
     End Sub

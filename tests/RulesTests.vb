@@ -94,7 +94,7 @@ Public Class RulesTests
     End Sub
 
     <Fact>
-    Public Sub LimiterAndOilBlinkWhileWaterTemperatureStaysLit()
+    Public Sub LimiterAndTemperaturesBlink()
         Using f = Started()
             SetField(f, "MAXRPM", 8000)
             CType(Ctl(f, "CheckBox1"), CheckBox).Checked = True
@@ -111,7 +111,8 @@ Public Class RulesTests
             Assert.All(blinks, Sub(b) Assert.Equal(If(b.Item2, 2, 0), b.Item1))
             SetField(f, "OLTEMP", 0)
             SetField(f, "WATEMP", 102)
-            Assert.All(Enumerable.Range(0, 6), Sub(i) Assert.Equal(2, Lights(f)))
+            blinks = SixPasses(f)
+            Assert.All(blinks, Sub(b) Assert.Equal(If(b.Item2, 2, 0), b.Item1))
         End Using
     End Sub
 
