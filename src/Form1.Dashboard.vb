@@ -1,7 +1,7 @@
 Partial Public Class Form1
     Inherits System.Windows.Forms.Form
 
-    Private Sub nisse()
+    Private Sub UpdateDashboard()
 
 
         ' Readings above 400 or below 1 are shown and sent as 0.
@@ -516,10 +516,10 @@ Partial Public Class Form1
         End If
 
         Panel2.Visible = True
-        firsttime()
+        ApplyInterface()
         ' One pass fills the labels and gauges before telemetry arrives. It needs TextBox1 and
         ' TextBox2, which are filled above, or the gauges scale to 0.
-        nisse()
+        UpdateDashboard()
 
     End Sub
 End Class

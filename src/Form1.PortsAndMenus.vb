@@ -10,7 +10,7 @@ Partial Public Class Form1
     ''' Applies the chosen interface: sizes the form, shows the matching panel and opens comport.
     ''' For Simbox it probes for the echo reply and falls back to Findcom on any failure.
     ''' </summary>
-    Private Sub firsttime()
+    Private Sub ApplyInterface()
         ' The LCD option is enabled again below only when the Simbox interface is checked.
         SimboxLCDInterfaceToolStripMenuItem.Enabled = False
         Dim countText As String
@@ -367,12 +367,12 @@ Partial Public Class Form1
         SimboxInterfaceToolStripMenuItem.Checked = False
         SimboxLCDInterfaceToolStripMenuItem.Checked = False
 
-        firsttime()
+        ApplyInterface()
     End Sub
     Private Sub SimboxInterfaceToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SimboxInterfaceToolStripMenuItem.Click
         SimlightInterfaceToolStripMenuItem.Checked = False
         SimboxInterfaceToolStripMenuItem.Checked = True
-        firsttime()
+        ApplyInterface()
     End Sub
     Private Sub SimboxLCDInterfaceToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SimboxLCDInterfaceToolStripMenuItem.Click
         ' Toggles the LCD option, and turning it on also selects the Simbox interface. Only the
@@ -455,7 +455,7 @@ Partial Public Class Form1
             Timer4.Enabled = led2on Or led3on
             led1on = False
             Button2.BackColor = System.Drawing.SystemColors.Control
-            nisse()
+            UpdateDashboard()
         End If
 
     End Sub
@@ -470,7 +470,7 @@ Partial Public Class Form1
             Timer4.Enabled = led1on Or led3on
             led2on = False
             Button3.BackColor = System.Drawing.SystemColors.Control
-            nisse()
+            UpdateDashboard()
         End If
 
     End Sub
@@ -485,7 +485,7 @@ Partial Public Class Form1
             Timer4.Enabled = led1on Or led2on
             led3on = False
             Button4.BackColor = System.Drawing.SystemColors.Control
-            nisse()
+            UpdateDashboard()
         End If
 
     End Sub

@@ -112,20 +112,20 @@ Partial Public Class Form1
     End Sub
     ''' <summary>
     ''' Polls the named mapping. Once it exists, each tick copies one snapshot into the shared
-    ''' fields and calls nisse.
+    ''' fields and calls UpdateDashboard.
     ''' </summary>
     Private Sub Timer3_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer3.Tick
         Dim xsimslot As SLOTSTRUCT
         ' Returns 0 while no process has created the mapping; the Else branch then retries once a
         ' second.
-        Me.Globaladress = OpenFileMappingA(2, -1, "Global\xsimgaugeslot")
-        If Me.Globaladress <> 0 Then ' it exist
-            inputmmf = MapViewOfFile(Me.Globaladress, 2, 0, 0, 0)
+        mappingHandle = OpenFileMappingA(2, -1, "Global\xsimgaugeslot")
+        If mappingHandle <> 0 Then ' it exist
+            inputmmf = MapViewOfFile(mappingHandle, 2, 0, 0, 0)
             ' The copy must be taken before UnmapViewOfFile, since inputmmf is no longer valid
             ' afterwards.
             xsimslot = Marshal.PtrToStructure(inputmmf, GetType(SLOTSTRUCT))
             UnmapViewOfFile(inputmmf)
-            CloseHandle(Me.Globaladress)
+            CloseHandle(mappingHandle)
             RPM = xsimslot.slotdata30
             GEAR = xsimslot.slotdata31
             SPEED = xsimslot.slotdata32
@@ -142,7 +142,7 @@ Partial Public Class Form1
             Label32.Text = "X-SIM OnLine"
             Button7.BackColor = Color.Green
             setonce = True
-            nisse()
+            UpdateDashboard()
         Else
             Timer3.Interval = 1000
         End If
@@ -276,7 +276,7 @@ Partial Public Class Form1
                         lapcount = Dades(9)
                         ' Speed takes the larger of fields 31 and 32.
                         If Dades(32) > SPEED Then SPEED = Dades(32)
-                        nisse()
+                        UpdateDashboard()
                     End If
 
                 End If
@@ -309,14 +309,14 @@ Partial Public Class Form1
         Dim EPserverAddress As IPAddress = New IPAddress(sIP)
         Dim EPserver As New IPEndPoint(EPserverAddress, Port)
         Dim Socket As New System.Net.Sockets.Socket(AddressFamily.InterNetwork, SocketType.Stream, ProtocolType.Tcp)
-        Dim ConnectNOK As Boolean
+        Dim ConnectOK As Boolean
         Dim ReceiveOK As Boolean
         Socket.BeginConnect(EPserver, New AsyncCallback(AddressOf ConnectCallback), Socket)
         Socket.ReceiveTimeout = 1000
         ' Allows 500 ms for the connect and another 500 ms for the first data. The link counts as
         ' connected only if both arrive.
         If connectDone.WaitOne(500, False) = True Then
-            ConnectNOK = True
+            ConnectOK = True
             Receive(Socket)
             If receiveDone.WaitOne(500, False) = True Then
                 ReceiveOK = True
@@ -330,7 +330,7 @@ Partial Public Class Form1
 
         End If
         ' Only now does the Timer5 watchdog start.
-        If ConnectNOK And ReceiveOK Then
+        If ConnectOK And ReceiveOK Then
             discontimer = 0
             Timer5.Enabled = True
             CONNECTED = True
@@ -345,7 +345,7 @@ Partial Public Class Form1
 
     End Sub
     Private Sub Timer4_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer4.Tick
-        nisse()
+        UpdateDashboard()
     End Sub
 
     ''' <summary>

@@ -146,7 +146,7 @@ Partial Public Class Form1
     Private fact As Double
     Private rpmGaugeCal As Double
     Private SpeGaugeCal As Double
-    ' The frame parts are text: nisse pads them with "000" and joins them between "A" and "Q".
+    ' The frame parts are text: UpdateDashboard pads them with "000" and joins them between "A" and "Q".
     Private GEAR As String
     Private GEARSET As String
     Private LIGHTSSET As String
@@ -156,7 +156,7 @@ Partial Public Class Form1
     ' Auto-reset, so each wait in ConnectOnline needs a new connect or a new read.
     Private connectDone As New System.Threading.AutoResetEvent(False)
     Private receiveDone As New System.Threading.AutoResetEvent(False)
-    Private Globaladress As Integer
+    Private mappingHandle As Integer
     Private inputmmf As IntPtr
 
     Private Declare Function OpenFileMappingA Lib "kernel32" (ByVal dwDesiredAccess As Integer, ByVal bInheritHandle As Integer, ByVal lpName As String) As Integer

@@ -33,9 +33,9 @@ Module Helpers
         Return CType(Field(f, name), ToolStripMenuItem)
     End Function
 
-    ' Runs the private nisse once, as the timers and the socket reader do.
-    Sub Nisse(f As Form1)
-        GetType(Form1).GetMethod("nisse", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f, Nothing)
+    ' Runs the private UpdateDashboard once, as the timers and the socket reader do.
+    Sub UpdateDashboard(f As Form1)
+        GetType(Form1).GetMethod("UpdateDashboard", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f, Nothing)
     End Sub
 
     ' Lets the form's timers and events run for the given time.

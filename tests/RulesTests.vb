@@ -2,7 +2,7 @@ Imports System.Windows.Forms
 Imports WindowsApplication1
 Imports Xunit
 
-' The rules in nisse, run as the socket reader runs them: fields set, then one pass.
+' The rules in UpdateDashboard, run as the socket reader runs them: fields set, then one pass.
 Public Class RulesTests
     Private Shared Function Started() As Form1
         FreshSettings()
@@ -14,12 +14,12 @@ Public Class RulesTests
     Private Shared Function Lap(f As Form1, lapcount As Integer, fuel As Single) As Form1
         SetField(f, "lapcount", lapcount.ToString())
         SetField(f, "literleft", fuel)
-        Nisse(f)
+        UpdateDashboard(f)
         Return f
     End Function
 
     Private Shared Function Lights(f As Form1) As Integer
-        Nisse(f)
+        UpdateDashboard(f)
         Return CInt(Field(f, "LIGHTS")) And 15
     End Function
 
@@ -141,12 +141,12 @@ Public Class RulesTests
             SetField(f, "MAXRPM", 9000)
             SetField(f, "RPM", 6000)
             SetField(f, "SPEED", 150)
-            Nisse(f)
+            UpdateDashboard(f)
             Assert.Equal("060", Field(f, "rpmGauge"))
             Assert.Equal("050", Field(f, "SpeGauge"))
             Ctl(f, "TextBox1").Text = "50"
             Ctl(f, "TextBox2").Text = "200"
-            Nisse(f)
+            UpdateDashboard(f)
             Assert.Equal("030", Field(f, "rpmGauge"))
             Assert.Equal("100", Field(f, "SpeGauge"))
             ' Above the gauge's top (TextBox4) the first button halves, the second fits MAXRPM to it.
@@ -154,15 +154,15 @@ Public Class RulesTests
             SetField(f, "MAXRPM", 16000)
             SetField(f, "RPM", 16000)
             Ctl(f, "TextBox4").Text = "8000"
-            Nisse(f)
+            UpdateDashboard(f)
             Assert.Equal("080", Field(f, "rpmGauge"))
             CType(Ctl(f, "RadioButton2"), RadioButton).Checked = True
             Ctl(f, "TextBox4").Text = "11000"
-            Nisse(f)
+            UpdateDashboard(f)
             Assert.Equal("110", Field(f, "rpmGauge"))
             ' Speeds above 400 read 0.
             SetField(f, "SPEED", 401)
-            Nisse(f)
+            UpdateDashboard(f)
             Assert.Equal("000", Field(f, "SpeGauge"))
             Assert.Equal("0", Ctl(f, "Label13").Text)
         End Using

@@ -92,7 +92,7 @@ Public Class SerialTests
             Using f = SimlightOn(light)
                 Assert.Equal(9600, Port(f).BaudRate)
                 Pump(1500)
-                ' Load's nisse sends the worm bit (64) as one character, Timer1 the same as text,
+                ' Load's UpdateDashboard sends the worm bit (64) as one character, Timer1 the same as text,
                 ' and its tenth tick 0.
                 Assert.StartsWith("A" & ChrW(64) & "QA64Q", light.Received())
                 Assert.EndsWith("A64QA0Q", light.Received())
@@ -127,7 +127,7 @@ Public Class SerialTests
                 Pump(300)
                 Assert.False(Port(f).RtsEnable Or Port(f).DtrEnable)
                 Menu(f, "WormOnToolStripMenuItem").PerformClick()
-                Nisse(f)
+                UpdateDashboard(f)
                 Assert.EndsWith("A" & ChrW(70) & "Q", light.Received())
             End Using
         End Using
@@ -145,7 +145,7 @@ Public Class SerialTests
                 SetField(f, "MAXRPM", 9000)
                 SetField(f, "SPEED", 150)
                 SetField(f, "GEAR", "3")
-                Nisse(f)
+                UpdateDashboard(f)
                 Assert.Equal(38400, Port(f).BaudRate)
                 Assert.EndsWith("A" & ChrW(64) & "4060050" & "00000Q", box.Received())
                 Assert.Equal("YES", Ctl(f, "Label15").Text)
@@ -155,7 +155,7 @@ Public Class SerialTests
                 SetField(f, "RPM", 12000)
                 SetField(f, "MAXRPM", 12000)
                 Ctl(f, "TextBox4").Text = "20000"
-                Nisse(f)
+                UpdateDashboard(f)
                 ' Shift stage 1 (MAXRPM - 180 with no gear offset in reverse) lights LED 1.
                 Assert.EndsWith("A" & ChrW(65) & "0200050" & "00000Q", box.Received())
                 Assert.Equal("R", Ctl(f, "Label4").Text)
