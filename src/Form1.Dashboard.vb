@@ -75,7 +75,7 @@ Partial Public Class Form1
                 If count2 > 0 Then
                     literavg = literavg + (literleftold - literleft)
                     Label28.Text = String.Format("{0:N2}", literavg / count2)
-                    Label30.Text = Val(count2)
+                    Label30.Text = count2
                 End If
                 count2 = count2 + 1
                 literleftold = literleft
@@ -105,10 +105,10 @@ Partial Public Class Form1
         LIGHTS = 0
         Dim BPCAL As Integer
 
-        Dim TMPSHIFTLITE1 As Boolean = Nothing
-        Dim TMPSHIFTLITE2 As Boolean = Nothing
-        Dim TMPSHIFTLITE3 As Boolean = Nothing
-        Dim TMPSHIFTLITE4 As Boolean = Nothing
+        Dim TMPSHIFTLITE1 As Boolean
+        Dim TMPSHIFTLITE2 As Boolean
+        Dim TMPSHIFTLITE3 As Boolean
+        Dim TMPSHIFTLITE4 As Boolean
         ' BPCAL is a fresh local, so gears outside 1 to 5 (reverse, neutral) use offset 0.
         Select Case GEAR
             Case "1"
@@ -306,7 +306,7 @@ Partial Public Class Form1
         LIGHTSSET = ChrW(LIGHTS)
         Label1.Text = String.Format("{0:0}", Val(RPM))
         ' The gear is sent as one higher, so reverse (-1) goes out as 0 and neutral as 1.
-        GEARSET = Val(GEAR + 1)
+        GEARSET = GEAR + 1
         If GEAR > 0 Then
             Label4.Text = GEAR
         End If
@@ -332,7 +332,7 @@ Partial Public Class Form1
         rpmGaugeCal = RPM / 100
         rpmGaugeCal = rpmGaugeCal * Scaleadju / 100 / fact
         rpmGaugeCal = CInt(rpmGaugeCal)
-        rpmGauge = Val(rpmGaugeCal)
+        rpmGauge = rpmGaugeCal
         ' The value is padded and cut to three characters. A value of 1000 or more keeps only its
         ' last three digits.
         rpmGauge = "000" + rpmGauge
@@ -344,7 +344,7 @@ Partial Public Class Form1
         SpeGaugeCal = SpeGaugeCal * SpeScaleadju / 100
         SpeGaugeCal = CInt(SpeGaugeCal / 3)
 
-        SpeGauge = Val(SpeGaugeCal)
+        SpeGauge = SpeGaugeCal
         SpeGauge = "000" + SpeGauge
         SpeGauge = Microsoft.VisualBasic.Right(SpeGauge, 3)
 
@@ -355,7 +355,7 @@ Partial Public Class Form1
                 ' The baud rate is set before every write because the Simlight branch below uses
                 ' the same port at 9600. The frame is "A", one lights character, the gear, three
                 ' rpm digits, three speed digits and "00000Q".
-                comport.BaudRate() = 38400
+                comport.BaudRate = 38400
                 comport.Write("A" + LIGHTSSET + GEARSET + rpmGauge + SpeGauge + "00000Q")
             End If
             Label15.Text = "YES"
@@ -364,7 +364,7 @@ Partial Public Class Form1
         End If
         If SimlightInterfaceToolStripMenuItem.Checked = True Then
             If comport.IsOpen = True Then
-                comport.BaudRate() = 9600
+                comport.BaudRate = 9600
                 comport.Write("A" + LIGHTSSET + "Q")
                 ' Only totals of exactly 1, 2 or 3 drive the RTS and DTR lines. Any total with bit
                 ' 4, 8 or 64 set clears both lines.

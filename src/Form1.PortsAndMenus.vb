@@ -402,7 +402,7 @@ Partial Public Class Form1
 
         End If
         ' comport keeps its last baud rate and framing; only the port name changes.
-        COMSELE = ComboBox1.SelectedItem()
+        COMSELE = ComboBox1.SelectedItem
         ComboBox1.Text = COMSELE
 
         comport.PortName = COMSELE
@@ -503,7 +503,7 @@ Partial Public Class Form1
                 Timer1.Enabled = False
             End If
 
-            LIGHTSSET = Val(LIGHTS)
+            LIGHTSSET = LIGHTS
 
 
             If comport.IsOpen = True Then

@@ -202,7 +202,7 @@ Partial Public Class Form1
         state.workSocket = client
         ' Begin receiving the data from the remote device. 
         Try
-            client.BeginReceive(state.buffer, 0, StateObject.BufferSize, 0, _
+            client.BeginReceive(state.buffer, 0, StateObject.BufferSize, SocketFlags.None, _
             New AsyncCallback(AddressOf ReceiveCallback), state)
         Catch e As SocketException
 
@@ -284,7 +284,7 @@ Partial Public Class Form1
             End If
             ' Get the rest of the data, once this read is parsed, so that two reads never share
             ' the buffer and the string builder.
-            client.BeginReceive(state.buffer, 0, StateObject.BufferSize, 0, _
+            client.BeginReceive(state.buffer, 0, StateObject.BufferSize, SocketFlags.None, _
             New AsyncCallback(AddressOf ReceiveCallback), state)
             ' Set on every nonempty read; ConnectOnline takes the first one within 500 ms as proof
             ' that data is arriving.
