@@ -290,7 +290,7 @@ Partial Public Class Form1
                 Catch exc As UnauthorizedAccessException
                     comport.Close()
                     comerror = True
-                Catch vExc As IO.IOException
+                Catch exc As IO.IOException
                     comport.Close()
                     comerror = True
                 End Try
